@@ -24,4 +24,9 @@ Module modMain
         GetSysPath = strPath
     End Function
 
+    Public Sub Main()
+        clsCN.ConnString = My.Application.CommandLineArgs(0)
+        Application.Run(New frmGongJu)
+    End Sub
+
 End Module
