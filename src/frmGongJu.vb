@@ -25,7 +25,7 @@ Public Class frmGongJu
     Private Sub frmGongJu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MyName = Replace(Application.ExecutablePath, ".exe", "")
         ' Mid is 1-based and LastIndexOf is 0-based, hence +2. "C:\a\tool.exe" gives "tool".
-        MyName = Mid(MyName, MyName.LastIndexOf("\") + 2)
+        MyName = Mid(MyName, MyName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 2)
         Me.Text = MyName
 
         ShowList()

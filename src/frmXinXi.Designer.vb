@@ -28,7 +28,7 @@ Partial Class frmXinXi
         '
         Me.lbXinXi.Location = New System.Drawing.Point(16, 16)
         Me.lbXinXi.Name = "lbXinXi"
-        Me.lbXinXi.Size = New System.Drawing.Size(400, 160)
+        Me.lbXinXi.Size = New System.Drawing.Size(400, 120)
         Me.lbXinXi.TabIndex = 0
         Me.lbXinXi.Text = "本工具检查部门、存货分类、地区分类、供应商分类、结算方式、科目、客户分类、收发类别" & _
             "八类基本档案的编码级次：把级次表（GradeDef）中的级次表值、信息表（accInformation）中的信息表值，" & _
@@ -40,7 +40,7 @@ Partial Class frmXinXi
         '
         Me.btQuXiao.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btQuXiao.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.btQuXiao.Location = New System.Drawing.Point(176, 184)
+        Me.btQuXiao.Location = New System.Drawing.Point(176, 144)
         Me.btQuXiao.Name = "btQuXiao"
         Me.btQuXiao.Size = New System.Drawing.Size(80, 24)
         Me.btQuXiao.TabIndex = 1
@@ -50,7 +50,7 @@ Partial Class frmXinXi
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
         Me.CancelButton = Me.btQuXiao
-        Me.ClientSize = New System.Drawing.Size(432, 216)
+        Me.ClientSize = New System.Drawing.Size(432, 176)
         Me.Controls.Add(Me.lbXinXi)
         Me.Controls.Add(Me.btQuXiao)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
