@@ -11,6 +11,7 @@ Public Class frmGongJuTests
     Private ReadOnly cDir As String = AppDomain.CurrentDomain.BaseDirectory & "/"
     Private ReadOnly prcServer As Process
     Private ReadOnly cConn As String
+    Private ReadOnly cDb As String = Path.GetTempFileName()
     Private ReadOnly frm As frmGongJu
 
     Public Sub New()
@@ -18,7 +19,7 @@ Public Class frmGongJuTests
         lsn.Start()
         Dim iPort = CType(lsn.LocalEndpoint, IPEndPoint).Port
         lsn.Stop()
-        prcServer = Process.Start(New ProcessStartInfo("dotnet", String.Format("""{0}../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll"" {1} ""{2}""", cDir, iPort, Path.GetTempFileName())) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        prcServer = Process.Start(New ProcessStartInfo("dotnet", String.Format("""{0}../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll"" {1} ""{2}""", cDir, iPort, cDb)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         prcServer.StandardOutput.ReadLine()
         cConn = "Data Source=127.0.0.1," & iPort & ";User ID=sa;Password=sa"
         clsCN.ConnString = cConn
@@ -30,6 +31,8 @@ Public Class frmGongJuTests
     Public Sub Dispose() Implements IDisposable.Dispose
         frm.Dispose()
         prcServer.Kill()
+        prcServer.WaitForExit()
+        File.Delete(cDb)
         SqlClient.SqlConnection.ClearAllPools()
     End Sub
 
