@@ -70,47 +70,49 @@ Public Class frmGongJu
                 cField = "cRdCode"
         End Select
         cn = clsCN.ConnSQL
-        cSQL = "SELECT GradeClsName, KeyWord, CodInGrule " & _
-                "FROM GradeDef " & _
-                "WHERE GradeClsName = '" & Replace(JiCiName, "'", "''") & "'"
-        rsField = clsCN.GetDR(cSQL, cn)
-        If rsField.Read Then
-            cName = Trim(rsField.Item("GradeClsName").ToString)
-            cTable = Trim(rsField.Item("KeyWord").ToString)
-            JiCiList = Trim(rsField.Item("CodInGrule").ToString)
-        End If
-        rsField.Close()
+        Try
+            cSQL = "SELECT GradeClsName, KeyWord, CodInGrule " & _
+                    "FROM GradeDef " & _
+                    "WHERE GradeClsName = '" & Replace(JiCiName, "'", "''") & "'"
+            rsField = clsCN.GetDR(cSQL, cn)
+            If rsField.Read Then
+                cName = Trim(rsField.Item("GradeClsName").ToString)
+                cTable = Trim(rsField.Item("KeyWord").ToString)
+                JiCiList = Trim(rsField.Item("CodInGrule").ToString)
+            End If
+            rsField.Close()
 
-        cSQL = "SELECT cValue " & _
-                "FROM accInformation " & _
-                "WHERE cCaption = '" & Replace(JiCiName, "'", "''") & "'"
-        rsField = clsCN.GetDR(cSQL, cn)
-        If rsField.Read Then
-            ' Commas are stripped so a stored "2,2,3" compares directly with the computed "223".
-            cJiCiVal = Trim(rsField.Item("cValue").ToString).Replace(",", "")
-        End If
-        rsField.Close()
+            cSQL = "SELECT cValue " & _
+                    "FROM accInformation " & _
+                    "WHERE cCaption = '" & Replace(JiCiName, "'", "''") & "'"
+            rsField = clsCN.GetDR(cSQL, cn)
+            If rsField.Read Then
+                ' Commas are stripped so a stored "2,2,3" compares directly with the computed "223".
+                cJiCiVal = Trim(rsField.Item("cValue").ToString).Replace(",", "")
+            End If
+            rsField.Close()
 
-        ' Ascending order is required because each level is computed as the difference from the
-        ' previous, shorter length.
-        cSQL = "SELECT DISTINCT LEN(" & cField & ") AS cGrade FROM " & cTable & " ORDER BY LEN(" & cField & ")"
-        rsField = clsCN.GetDR(cSQL, cn)
-        iLev = 0
-        cLev = ""
-        Do While rsField.Read
-            ' Each level is the gap between one distinct code length and the previous one. Lengths
-            ' 2, 4 and 7 give "2" & "2" & "3" = "223".
-            cLev = cLev & Trim((Val(Trim(rsField.Item("cGrade").ToString)) - iLev).ToString)
-            iLev = Val(Trim(rsField.Item("cGrade").ToString))
-        Loop
-        rsField.Close()
-
-        cn.Close()
+            ' Ascending order is required because each level is computed as the difference from the
+            ' previous, shorter length.
+            cSQL = "SELECT DISTINCT LEN(" & cField & ") AS cGrade FROM " & cTable & " ORDER BY LEN(" & cField & ")"
+            rsField = clsCN.GetDR(cSQL, cn)
+            iLev = 0
+            cLev = ""
+            Do While rsField.Read
+                ' Each level is the gap between one distinct code length and the previous one. Lengths
+                ' 2, 4 and 7 give "2" & "2" & "3" = "223".
+                cLev = cLev & Trim((Val(Trim(rsField.Item("cGrade").ToString)) - iLev).ToString)
+                iLev = Val(Trim(rsField.Item("cGrade").ToString))
+            Loop
+            rsField.Close()
+        Finally
+            cn.Close()
+        End Try
 
         If cLev <> "" Then
             ' The row is listed when the computed levels are not a leading part of either stored
             ' setting, or when the two stored settings differ from each other.
-            If Not JiCiList.IndexOf(cLev) = 0 Or JiCiList <> cJiCiVal Or cJiCiVal.IndexOf(cLev) <> 0 Then
+            If Not JiCiList.IndexOf(cLev) = 0 OrElse JiCiList <> cJiCiVal OrElse cJiCiVal.IndexOf(cLev) <> 0 Then
                 Dim lvi As New System.Windows.Forms.ListViewItem
                 lvi.Text = cName
                 lvi.SubItems.Add(cTable)

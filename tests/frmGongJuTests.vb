@@ -62,9 +62,9 @@ Public Class frmGongJuTests
 
     <Fact>
     Public Sub RefreshShowsTheCodesAsTheyAreNow()
-        Assert.True(clsCN.ExecSQL("INSERT INTO Department VALUES ('010101')" & vbCrLf & "DELETE FROM code WHERE LEN(cCode) > 6"), clsCN.ErrMsg)
+        Assert.True(clsCN.ExecSQL("INSERT INTO Department VALUES ('010101')" & vbCrLf & "DELETE FROM code WHERE LEN(cCode) > 6" & vbCrLf & "DELETE FROM accInformation WHERE cCaption = '收发类别编码级次'"), clsCN.ErrMsg)
         frm.btSHuaXin.PerformClick()
-        Assert.Equal({"部门编码级次 Department 22 22 222", "供应商分类编码级次 VendorClass 22 22 223", "客户分类编码级次 CustomerClass 22 23 22"}, Rows())
+        Assert.Equal({"部门编码级次 Department 22 22 222", "供应商分类编码级次 VendorClass 22 22 223", "客户分类编码级次 CustomerClass 22 23 22", "收发类别编码级次 Rd_Style 12  12"}, Rows())
     End Sub
 
     <Fact>
