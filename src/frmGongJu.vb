@@ -47,7 +47,7 @@ Public Class frmGongJu
         Dim iLev As Integer
 
 
-        Dim cn As New SqlClient.SqlConnection
+        Dim cn As SqlClient.SqlConnection
         Dim rsField As SqlClient.SqlDataReader
 
         ' These strings must match the ones passed from ShowList.
@@ -101,7 +101,7 @@ Public Class frmGongJu
             Do While rsField.Read
                 ' Each level is the gap between one distinct code length and the previous one. Lengths
                 ' 2, 4 and 7 give "2" & "2" & "3" = "223".
-                cLev = cLev & Trim((Val(Trim(rsField.Item("cGrade").ToString)) - iLev).ToString)
+                cLev = cLev & (Val(Trim(rsField.Item("cGrade").ToString)) - iLev).ToString
                 iLev = Val(Trim(rsField.Item("cGrade").ToString))
             Loop
             rsField.Close()
@@ -140,7 +140,7 @@ Public Class frmGongJu
 
     Private Sub btQueDing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btQueDing.Click
         Dim cLev, cSQL As String
-        Dim lvi As New Windows.Forms.ListViewItem
+        Dim lvi As Windows.Forms.ListViewItem
         Dim i, iEnd As Integer
         Dim cDouHao As String
         For Each lvi In lvJiCi.Items
